@@ -122,6 +122,40 @@ Public Class Main
         DisplayText("Exception received: " + data.dwException.ToString)
     End Sub
 
+    ' The reply to Calculate: each type's speeds at max gross weight, scaled with the square root
+    ' of the weight ratio
+    Private Sub fsx_simconnect_OnRecvSimobjectDataBytype(ByVal sender As SimConnect, ByVal data As SIMCONNECT_RECV_SIMOBJECT_DATA_BYTYPE)
+        If data.dwRequestID = DataRequests.Request_1 Then
+            Dim s1 As Struct1 = data.dwData(0)
+            Dim flaps As String
+            Dim speeds As Double()
+            Select Case s1.model
+                Case "B744"
+                    flaps = "20" : speeds = New Double() {160, 172, 180, 177}
+                Case "B738"
+                    flaps = "5" : speeds = New Double() {154, 157, 162, 161}
+                Case "CRJ700"
+                    flaps = "8" : speeds = New Double() {146, 151, 158, 145}
+                Case "B350"
+                    flaps = "APPR" : speeds = New Double() {98, 103, 111, 104}
+                Case Else
+                    DisplayText("Aircraft not supported: " + s1.model)
+                    For Each box As Control In Resultg.Controls
+                        If TypeOf box Is TextBox Then box.Text = ""
+                    Next
+                    Exit Sub
+            End Select
+            Dim factor As Double = Math.Sqrt(s1.gw / s1.mgw)
+            Atype.Text = s1.model
+            Fset.Text = flaps
+            V1.Text = Math.Round(speeds(0) * factor).ToString
+            Vr.Text = Math.Round(speeds(1) * factor).ToString
+            V2.Text = Math.Round(speeds(2) * factor).ToString
+            Vref.Text = Math.Round(speeds(3) * factor).ToString
+            DisplayText("V-speeds for " + s1.model + " calculated")
+        End If
+    End Sub
+
     ' Exit gracefully 
     Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         closeConnection()
