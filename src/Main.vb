@@ -209,20 +209,14 @@ Public Class Main
 
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Dim targetURL As String
-        targetURL = "mailto:author@vspeed.example"
-        System.Diagnostics.Process.Start(targetURL)
+        System.Diagnostics.Process.Start("mailto:author@vspeed.example")
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
-        Dim targetURL As String
-        targetURL = "www.flightsim-forum.example"
-        System.Diagnostics.Process.Start(targetURL)
+        System.Diagnostics.Process.Start("www.flightsim-forum.example")
     End Sub
 
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
-        Dim targetURL As String
-        targetURL = "www.sim-carrier.example"
-        System.Diagnostics.Process.Start(targetURL)
+        System.Diagnostics.Process.Start("www.sim-carrier.example")
     End Sub
 End Class
